@@ -33,6 +33,8 @@ Partial Class Form1
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ApriYouTubeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GestioneVideoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UnisciVideoMP4ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.EsciToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EsciToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -120,7 +122,7 @@ Partial Class Form1
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApriYouTubeToolStripMenuItem, Me.ToolStripSeparator1, Me.EsciToolStripMenuItem, Me.EsciToolStripMenuItem1})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApriYouTubeToolStripMenuItem, Me.GestioneVideoToolStripMenuItem, Me.UnisciVideoMP4ToolStripMenuItem, Me.ToolStripSeparator1, Me.EsciToolStripMenuItem, Me.EsciToolStripMenuItem1})
         Me.FileToolStripMenuItem.Image = CType(resources.GetObject("FileToolStripMenuItem.Image"), System.Drawing.Image)
         Me.FileToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.FileToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
@@ -136,6 +138,18 @@ Partial Class Form1
         Me.ApriYouTubeToolStripMenuItem.Name = "ApriYouTubeToolStripMenuItem"
         Me.ApriYouTubeToolStripMenuItem.Size = New System.Drawing.Size(212, 54)
         Me.ApriYouTubeToolStripMenuItem.Text = "Apri YouTube"
+        '
+        'GestioneVideoToolStripMenuItem
+        '
+        Me.GestioneVideoToolStripMenuItem.Name = "GestioneVideoToolStripMenuItem"
+        Me.GestioneVideoToolStripMenuItem.Size = New System.Drawing.Size(212, 54)
+        Me.GestioneVideoToolStripMenuItem.Text = "Gestione Video"
+        '
+        'UnisciVideoMP4ToolStripMenuItem
+        '
+        Me.UnisciVideoMP4ToolStripMenuItem.Name = "UnisciVideoMP4ToolStripMenuItem"
+        Me.UnisciVideoMP4ToolStripMenuItem.Size = New System.Drawing.Size(212, 54)
+        Me.UnisciVideoMP4ToolStripMenuItem.Text = "Unisci Video MP4"
         '
         'ToolStripSeparator1
         '
@@ -241,6 +255,8 @@ Partial Class Form1
     Friend WithEvents MenuStrip1 As MenuStrip
     Friend WithEvents FileToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ApriYouTubeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GestioneVideoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UnisciVideoMP4ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents EsciToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents EsciToolStripMenuItem1 As ToolStripMenuItem

@@ -213,6 +213,16 @@ Public Class Form1
 
     End Sub
 
+    Private Sub GestioneVideoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestioneVideoToolStripMenuItem.Click
+        Form2.Show()
+
+    End Sub
+
+    Private Sub UnisciVideoMP4ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnisciVideoMP4ToolStripMenuItem.Click
+        unione.Show()
+
+    End Sub
+
     Private Sub EsciToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EsciToolStripMenuItem1.Click
         SPEC(False)
         chiudo = False
