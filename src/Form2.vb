@@ -180,10 +180,10 @@ Public Class Form2
         ' to pick its file filter.
         If PIPO = 0 Then
             arguments = String.Format("-i ""{0}"" -vcodec libx264 -crf 30 -acodec aac -y ""{1}""", inputFile, outputFile)
-            ' The quality is injected by replacing the "30" placeholder with valore. valore is set
-            ' to "30" in Load and changed in NumericUpDown1_Click, within the designer range of 23
-            ' to 45.
-            arguments = Replace(arguments, "30", valore) ' sostituisco la qualità
+            ' The quality is injected by replacing the "-crf 30" placeholder with valore, so a "30"
+            ' in a file path stays as it is. valore is set to "30" in Load and changed in
+            ' NumericUpDown1_Click, within the designer range of 23 to 45.
+            arguments = Replace(arguments, "-crf 30", "-crf " & valore) ' sostituisco la qualità
         Else
             ' -vn drops the video stream, and the audio is encoded with libmp3lame at 128 kbit/s.
             arguments = String.Format("-i ""{0}"" -vn -acodec libmp3lame -b:a 128k ""{1}"" -y", inputFile, outputFile)
@@ -453,7 +453,7 @@ Public Class Form2
         Me.Close()
     End Sub
 
-    Private Sub NumericUpDown1_Click(sender As Object, e As EventArgs) Handles NumericUpDown1.Click
+    Private Sub NumericUpDown1_Click(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         valore = NumericUpDown1.Value
     End Sub
 
