@@ -35,10 +35,15 @@ Friend Module Aiuti
         mono_runtime_set_main_args(1, {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DownloadURL.exe")})
     End Sub
 
+    Private radice As String
+
+    ''' <summary>A new folder under one that holds all the tests' files and is emptied once a run.</summary>
     Function CartellaNuova() As String
-        Dim cartella = Path.Combine(Path.GetTempPath(), "dlurl-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
-        Return cartella
+        If radice Is Nothing Then
+            radice = Path.Combine(Path.GetTempPath(), "DownloadURL.Tests")
+            If Directory.Exists(radice) Then Directory.Delete(radice, True)
+        End If
+        Return Directory.CreateDirectory(Path.Combine(radice, Guid.NewGuid().ToString("N"))).FullName
     End Function
 
     ''' <summary>Runs a program to its end and returns its standard output.</summary>
