@@ -66,23 +66,30 @@ Public Class Form2Test
     Sub Annulla_FermaUnaCompressioneInCorso()
         Dim cartella = CartellaNuova()
         Dim lungo = Path.Combine(cartella, "lungo.mp4")
-        Esegui("ffmpeg", $"-v error -stream_loop 29 -i ""{Clip(cartella, "breve.mp4", "1280x720", audio:=False)}"" -c copy ""{lungo}""")
+        ' Noise keeps libx264 writing the output steadily, so a run that goes on after Annulla is seen.
+        Dim breve = Path.Combine(cartella, "breve.mp4")
+        Esegui("ffmpeg", $"-v error -f lavfi -i testsrc=s=640x360:r=25:d=2,noise=alls=40:allf=t -c:v libx264 -preset ultrafast -pix_fmt yuv420p ""{breve}""")
+        Esegui("ffmpeg", $"-v error -stream_loop 29 -i ""{breve}"" -c copy ""{lungo}""")
         Dim posta As New Posta()
         Using gestione = Preparato(lungo, Path.Combine(cartella, "compresso.mp4"), 0)
+            gestione.NumericUpDown1.Value = 23
             SynchronizationContext.SetSynchronizationContext(posta)
             gestione.BackgroundWorker1.RunWorkerAsync()
             Dim arrivo As Object = Nothing
             Do
                 Assert.True(posta.Arrivi.TryTake(arrivo, 60000))
-            Loop Until TypeOf arrivo Is ProgressChangedEventArgs
+            Loop Until TypeOf arrivo Is ProgressChangedEventArgs AndAlso CType(arrivo, ProgressChangedEventArgs).ProgressPercentage >= 5
 
-            Dim inizio = Date.Now
             Chiama(gestione, "ButtonCancel_Click", Nothing, EventArgs.Empty)
             Do
                 Assert.True(posta.Arrivi.TryTake(arrivo, 60000))
             Loop Until TypeOf arrivo Is RunWorkerCompletedEventArgs
             Assert.True(CType(arrivo, RunWorkerCompletedEventArgs).Cancelled)
-            Assert.True((Date.Now - inizio).TotalSeconds < 3)
+            Dim compresso As New FileInfo(Path.Combine(cartella, "compresso.mp4"))
+            Dim dimensione = compresso.Length
+            Thread.Sleep(1000)
+            compresso.Refresh()
+            Assert.Equal(dimensione, compresso.Length)
             SynchronizationContext.SetSynchronizationContext(Nothing)
         End Using
     End Sub
