@@ -30,7 +30,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Removes one extra dotted suffix left by yt-dlp stream names, e.g. "clip.f137.mp4" becomes
-    ''' "clip.mp4". Any trailing dot followed by letters or digits in the base name is removed.
+    ''' "clip.mp4". Only a trailing ".f" followed by digits, as yt-dlp names a format, is removed.
     ''' </summary>
     Private Sub puli()
         ' Ottieni il percorso completo del file
@@ -44,7 +44,7 @@ Public Class Form1
         Dim extensione As String = System.IO.Path.GetExtension(percorsoUtente)
 
         ' Rimuovi l'estensione originale dal nome del file (se presente)
-        Dim nomeFilePuliti As String = System.Text.RegularExpressions.Regex.Replace(nomeFile, "\.[a-zA-Z0-9]+$", "")
+        Dim nomeFilePuliti As String = System.Text.RegularExpressions.Regex.Replace(nomeFile, "\.f[0-9]+$", "")
 
         ' Ricostruisci il nome completo del file senza l'estensione duplicata
         Dim nomeFileCorretto As String = nomeFilePuliti & extensione
@@ -91,11 +91,14 @@ Public Class Form1
     ''' </summary>
     Private Sub InviaAggiornamentoProgressBar(valore As Integer)
         If ProgressBar1.InvokeRequired Then
-            ProgressBar1.Invoke(New Action(Sub() ProgressBar1.Value = valore))
+            ProgressBar1.Invoke(New Action(Sub()
+                                               ProgressBar1.Value = valore
+                                               ProgressBar1.Refresh()
+                                           End Sub))
         Else
             ProgressBar1.Value = valore
+            ProgressBar1.Refresh()
         End If
-        ProgressBar1.Refresh()
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -283,6 +286,9 @@ Public Class Form1
                                    Using processoYtDlp As New Process()
                                        processoYtDlp.StartInfo = processStartInfo
                                        processoYtDlp.Start()
+                                       ' Stderr is read alongside stdout, so that many warnings
+                                       ' cannot fill its pipe and stop yt-dlp.
+                                       Dim erroriYtDlp = processoYtDlp.StandardError.ReadToEndAsync()
 
                                        ' Leggi l'output in tempo reale
                                        Using reader = processoYtDlp.StandardOutput
@@ -347,9 +353,9 @@ Public Class Form1
                                        processoYtDlp.WaitForExit()
 
                                        If processoYtDlp.ExitCode <> 0 Then
-                                           ' Stderr is read only on failure, to build the error
+                                           ' Stderr is used only on failure, to build the error
                                            ' message.
-                                           Dim errorOutput As String = processoYtDlp.StandardError.ReadToEnd()
+                                           Dim errorOutput As String = erroriYtDlp.Result
 
                                            Throw New Exception($"yt-dlp ha riscontrato un problema: {errorOutput}")
 

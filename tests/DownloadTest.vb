@@ -47,6 +47,13 @@ Public Class DownloadTest
             Chiama(principale, "SPEC", True)
             Assert.Equal(Path.Combine("video", "clip.mp4"), principale.Label3.Text)
             Assert.Equal("File non trovato per il calcolo delle dimensioni.", principale.Label4.Text)
+
+            Dim episodio = Path.Combine(CartellaNuova(), "Episodio 1.5.mp4")
+            File.WriteAllBytes(episodio, New Byte(1048575) {})
+            Imposta(principale, "percorsoFileCompleto", episodio)
+            Chiama(principale, "SPEC", True)
+            Assert.Equal(episodio, principale.Label3.Text)
+            Assert.Equal("Dimensione Video: MB : " & Format(1.0, "0.00"), principale.Label4.Text)
         End Using
     End Sub
 
