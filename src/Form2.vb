@@ -150,10 +150,10 @@ Public Class Form2
         ' Labels 4 and 5 hold sizes in MB rounded to two decimals. For example, 100 MB reduced to
         ' 35 MB gives (100 - 35) / 100 * 100 = 65.00%. A larger result gives a negative
         ' percentage.
-        Dim ee0 = Val(Label4.Text)
-        Dim ee1 = Val(Label5.Text)
+        Dim ee0 = CDbl(Label4.Text)
+        Dim ee1 = CDbl(Label5.Text)
         Dim ele As Double = ee0 - ee1
-        ele = ele / Val(Label4.Text)
+        ele = ele / CDbl(Label4.Text)
         ele = ele * 100.0
         Dim roundedDouble As String = ele.ToString("F2")
         Label9.Text = roundedDouble + "%"
@@ -245,10 +245,12 @@ Public Class Form2
             End Using
 
             ffmpegProcess.WaitForExit()
-
+            ' A damaged or unsupported input makes ffmpeg exit with an error and no usable output.
+            If ffmpegProcess.ExitCode <> 0 Then Throw New Exception("ffmpeg è terminato con il codice " & ffmpegProcess.ExitCode)
 
         Catch ex As Exception
-            MessageBox.Show("Errore durante la compressione: " & ex.Message)
+            ' The error reaches RunWorkerCompleted as e.Error, so finale() does not run.
+            Throw New Exception("Errore durante la compressione: " & ex.Message)
         Finally
             ' This runs on every exit path, including the cancel branch. Setting the field back to
             ' Nothing keeps KillFFmpeg's null check meaningful for the next run.
@@ -274,10 +276,12 @@ Public Class Form2
         ButtonCancel.Enabled = False
         OperazioneToolStripMenuItem.Enabled = True
         INFOToolStripMenuItem.Enabled = True
+        Button2.Enabled = True
 
         ' Cancellation is tested first. finale() runs only on success, because it reads the size
         ' of fileo.
         If e.Cancelled Then
+            rese()
             ProgressBar1.Value = 0
 
             MessageBox.Show("Compressione annullata dall'utente.", "Annullato", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -344,9 +348,8 @@ Public Class Form2
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         If BackgroundWorker1.IsBusy Then
             BackgroundWorker1.CancelAsync()
-            ' CancelAsync only raises a flag. The UI is reset at once, while the worker stops on
-            ' its next loop pass and RunWorkerCompleted still fires afterwards.
-            rese()
+            ' CancelAsync only raises a flag. The worker stops on its next loop pass, and the UI is
+            ' reset in RunWorkerCompleted, so the menu stays disabled while the worker is busy.
         End If
     End Sub
 
@@ -722,13 +725,18 @@ Public Class Form2
             Function()
                 Dim exitCode As Integer = -1
                 Dim output As String = ""
-                Using proc As Process = Process.Start(startInfo)
-                    ' Stderr is read to the end before WaitForExit so that a full pipe cannot
-                    ' stall ffmpeg. The text is kept to show in the error message.
-                    output = proc.StandardError.ReadToEnd()
-                    proc.WaitForExit()
-                    exitCode = proc.ExitCode
-                End Using
+                Try
+                    Using proc As Process = Process.Start(startInfo)
+                        ' Stderr is read to the end before WaitForExit so that a full pipe cannot
+                        ' stall ffmpeg. The text is kept to show in the error message.
+                        output = proc.StandardError.ReadToEnd()
+                        proc.WaitForExit()
+                        exitCode = proc.ExitCode
+                    End Using
+                Catch ex As Exception
+                    ' ffmpeg could not be started: the message is shown as ffmpeg's error.
+                    output = ex.Message
+                End Try
                 Return Tuple.Create(exitCode, output)
             End Function)
 
@@ -741,7 +749,7 @@ Public Class Form2
             MsgBox("File unito con successo!", vbInformation, "Completato")
 
             ' Calcolo e aggiornamento dell'interfaccia utente
-            Dim percorsoMp4 As String = fileo
+            Dim percorsoMp4 As String = outputPathGlobal
             Dim infoFile As New FileInfo(percorsoMp4)
             Dim dimensioneFile As Double = infoFile.Length / (1024 * 1024)
             Label5.Text = Math.Round(dimensioneFile, 2)

@@ -49,6 +49,10 @@ Public Class Form2Test
 
             Chiama(gestione, "NuovoFileToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Assert.Equal(uscita, gestione.AxWindowsMediaPlayer1.URL)
+
+            File.WriteAllText(ingresso, "non è un video")
+            Dim errore = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Chiama(gestione, "BackgroundWorker1_DoWork", gestione.BackgroundWorker1, New DoWorkEventArgs(Nothing)))
+            Assert.StartsWith("Errore durante la compressione: ", errore.InnerException.Message)
         End Using
     End Sub
 
@@ -73,6 +77,7 @@ Public Class Form2Test
         Dim posta As New Posta()
         Using gestione = Preparato(lungo, Path.Combine(cartella, "compresso.mp4"), 0)
             gestione.NumericUpDown1.Value = 23
+            gestione.OperazioneToolStripMenuItem.Enabled = False
             SynchronizationContext.SetSynchronizationContext(posta)
             gestione.BackgroundWorker1.RunWorkerAsync()
             Dim arrivo As Object = Nothing
@@ -81,6 +86,7 @@ Public Class Form2Test
             Loop Until TypeOf arrivo Is ProgressChangedEventArgs AndAlso CType(arrivo, ProgressChangedEventArgs).ProgressPercentage >= 5
 
             Chiama(gestione, "ButtonCancel_Click", Nothing, EventArgs.Empty)
+            Assert.False(gestione.OperazioneToolStripMenuItem.Enabled)
             Do
                 Assert.True(posta.Arrivi.TryTake(arrivo, 60000))
             Loop Until TypeOf arrivo Is RunWorkerCompletedEventArgs
