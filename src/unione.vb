@@ -23,9 +23,10 @@ Public Class unione
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Using ofd As New OpenFileDialog()
-            ' Cleared first, so a cancelled dialog leaves no earlier selection for the merge to
-            ' use.
+            ' Cleared first, with its box, so a cancelled dialog leaves no earlier selection for
+            ' the merge to use.
             file10 = ""
+            TextBox1.Text = file10
             ' Configura il dialogo di apertura file
             ofd.Title = "Seleziona 1° file MP4"
             ofd.Filter = "File di testo (*.mp4)|*.mp4*"  ' Filtro per i file MP4
@@ -49,6 +50,7 @@ Public Class unione
         ' Utilizzo di OpenFileDialog per scegliere il file
         Using ofd As New OpenFileDialog()
             file20 = ""
+            TextBox2.Text = file20
             ' Configura il dialogo di apertura file
             ofd.Title = "Seleziona 2° file MP4"
             ofd.Filter = "File di testo (*.mp4)|*.mp4*"  ' Filtro per i file MP4
@@ -71,6 +73,7 @@ Public Class unione
 
         Using sfd As New SaveFileDialog()
             file30 = ""
+            TextBox3.Text = file30
             ' Configura il dialogo di salvataggio file
             sfd.Title = "Salva file unito MP4"
             sfd.Filter = "File di testo (*.mp4)|*.mp4*"  ' Filtro per i file MP4
