@@ -553,6 +553,10 @@ Public Class Form2
         Catch ex As Exception
             ' Ripristina il cursore del mouse
             Me.Cursor = Cursors.Default
+            ButtonCancel.Enabled = False
+            OperazioneToolStripMenuItem.Enabled = True
+            INFOToolStripMenuItem.Enabled = True
+            Button2.Enabled = True
 
             MessageBox.Show($"Si è verificato un errore: {ex.Message}", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -623,6 +627,7 @@ Public Class Form2
             OperazioneToolStripMenuItem.Enabled = True
             INFOToolStripMenuItem.Enabled = True
             VisualizzaToolStripMenuItem.Enabled = True
+            Button2.Enabled = True
 
             ProgressBar2.Enabled = False
 
