@@ -36,8 +36,8 @@ Partial Class Form1
         Me.GestioneVideoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.UnisciVideoMP4ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.INFOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EsciToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EsciToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.Label3 = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.TextBox()
@@ -122,7 +122,7 @@ Partial Class Form1
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApriYouTubeToolStripMenuItem, Me.GestioneVideoToolStripMenuItem, Me.UnisciVideoMP4ToolStripMenuItem, Me.ToolStripSeparator1, Me.EsciToolStripMenuItem, Me.EsciToolStripMenuItem1})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApriYouTubeToolStripMenuItem, Me.GestioneVideoToolStripMenuItem, Me.UnisciVideoMP4ToolStripMenuItem, Me.ToolStripSeparator1, Me.INFOToolStripMenuItem, Me.EsciToolStripMenuItem})
         Me.FileToolStripMenuItem.Image = CType(resources.GetObject("FileToolStripMenuItem.Image"), System.Drawing.Image)
         Me.FileToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.FileToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
@@ -156,6 +156,15 @@ Partial Class Form1
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(209, 6)
         '
+        'INFOToolStripMenuItem
+        '
+        Me.INFOToolStripMenuItem.Image = CType(resources.GetObject("INFOToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.INFOToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.INFOToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.INFOToolStripMenuItem.Name = "INFOToolStripMenuItem"
+        Me.INFOToolStripMenuItem.Size = New System.Drawing.Size(212, 54)
+        Me.INFOToolStripMenuItem.Text = "INFO"
+        '
         'EsciToolStripMenuItem
         '
         Me.EsciToolStripMenuItem.Image = CType(resources.GetObject("EsciToolStripMenuItem.Image"), System.Drawing.Image)
@@ -163,16 +172,7 @@ Partial Class Form1
         Me.EsciToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.EsciToolStripMenuItem.Name = "EsciToolStripMenuItem"
         Me.EsciToolStripMenuItem.Size = New System.Drawing.Size(212, 54)
-        Me.EsciToolStripMenuItem.Text = "INFO"
-        '
-        'EsciToolStripMenuItem1
-        '
-        Me.EsciToolStripMenuItem1.Image = CType(resources.GetObject("EsciToolStripMenuItem1.Image"), System.Drawing.Image)
-        Me.EsciToolStripMenuItem1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.EsciToolStripMenuItem1.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.EsciToolStripMenuItem1.Name = "EsciToolStripMenuItem1"
-        Me.EsciToolStripMenuItem1.Size = New System.Drawing.Size(212, 54)
-        Me.EsciToolStripMenuItem1.Text = "Esci"
+        Me.EsciToolStripMenuItem.Text = "Esci"
         '
         'Label3
         '
@@ -258,8 +258,8 @@ Partial Class Form1
     Friend WithEvents GestioneVideoToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents UnisciVideoMP4ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents INFOToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents EsciToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents EsciToolStripMenuItem1 As ToolStripMenuItem
     Friend WithEvents Label3 As TextBox
     Friend WithEvents Label4 As Label
     Friend WithEvents Label1 As TextBox

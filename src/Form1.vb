@@ -226,14 +226,14 @@ Public Class Form1
 
     End Sub
 
-    Private Sub EsciToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EsciToolStripMenuItem1.Click
+    Private Sub EsciToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EsciToolStripMenuItem.Click
         SPEC(False)
         chiudo = False
         Close()
 
     End Sub
 
-    Private Sub EsciToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EsciToolStripMenuItem.Click
+    Private Sub INFOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles INFOToolStripMenuItem.Click
         AboutBox1.ShowDialog()
 
     End Sub

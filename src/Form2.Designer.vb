@@ -26,7 +26,7 @@ Partial Class Form2
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form2))
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.OperazioneToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ComprimereVideoMPAToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ComprimereVideoMP4ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ComprimereVideoMP4InAudioMP3ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -80,7 +80,7 @@ Partial Class Form2
         '
         'OperazioneToolStripMenuItem
         '
-        Me.OperazioneToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ComprimereVideoMPAToolStripMenuItem, Me.ComprimereVideoMP4InAudioMP3ToolStripMenuItem, Me.ToolStripSeparator1, Me.ToolStripMenuItem1, Me.ToolStripMenuItem2, Me.ToolStripSeparator2, Me.EsciToolStripMenuItem})
+        Me.OperazioneToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ComprimereVideoMP4ToolStripMenuItem, Me.ComprimereVideoMP4InAudioMP3ToolStripMenuItem, Me.ToolStripSeparator1, Me.ToolStripMenuItem1, Me.ToolStripMenuItem2, Me.ToolStripSeparator2, Me.EsciToolStripMenuItem})
         Me.OperazioneToolStripMenuItem.Image = CType(resources.GetObject("OperazioneToolStripMenuItem.Image"), System.Drawing.Image)
         Me.OperazioneToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.OperazioneToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
@@ -88,15 +88,15 @@ Partial Class Form2
         Me.OperazioneToolStripMenuItem.Size = New System.Drawing.Size(127, 52)
         Me.OperazioneToolStripMenuItem.Text = "Operazione"
         '
-        'ComprimereVideoMPAToolStripMenuItem
+        'ComprimereVideoMP4ToolStripMenuItem
         '
-        Me.ComprimereVideoMPAToolStripMenuItem.BackColor = System.Drawing.SystemColors.Control
-        Me.ComprimereVideoMPAToolStripMenuItem.Image = CType(resources.GetObject("ComprimereVideoMPAToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.ComprimereVideoMPAToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.ComprimereVideoMPAToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.ComprimereVideoMPAToolStripMenuItem.Name = "ComprimereVideoMPAToolStripMenuItem"
-        Me.ComprimereVideoMPAToolStripMenuItem.Size = New System.Drawing.Size(308, 54)
-        Me.ComprimereVideoMPAToolStripMenuItem.Text = "Comprimere Video MP4"
+        Me.ComprimereVideoMP4ToolStripMenuItem.BackColor = System.Drawing.SystemColors.Control
+        Me.ComprimereVideoMP4ToolStripMenuItem.Image = CType(resources.GetObject("ComprimereVideoMP4ToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ComprimereVideoMP4ToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ComprimereVideoMP4ToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ComprimereVideoMP4ToolStripMenuItem.Name = "ComprimereVideoMP4ToolStripMenuItem"
+        Me.ComprimereVideoMP4ToolStripMenuItem.Size = New System.Drawing.Size(308, 54)
+        Me.ComprimereVideoMP4ToolStripMenuItem.Text = "Comprimere Video MP4"
         '
         'ComprimereVideoMP4InAudioMP3ToolStripMenuItem
         '
@@ -451,7 +451,7 @@ Partial Class Form2
     End Sub
     Friend WithEvents MenuStrip1 As MenuStrip
     Friend WithEvents OperazioneToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ComprimereVideoMPAToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ComprimereVideoMP4ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ComprimereVideoMP4InAudioMP3ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents EsciToolStripMenuItem As ToolStripMenuItem

@@ -182,7 +182,7 @@ Public Class Form2
             arguments = String.Format("-i ""{0}"" -vcodec libx264 -crf 30 -acodec aac -y ""{1}""", inputFile, outputFile)
             ' The quality is injected by replacing the "-crf 30" placeholder with valore, so a "30"
             ' in a file path stays as it is. valore is set to "30" in Load and changed in
-            ' NumericUpDown1_Click, within the designer range of 23 to 45.
+            ' NumericUpDown1_ValueChanged, within the designer range of 23 to 45.
             arguments = Replace(arguments, "-crf 30", "-crf " & valore) ' sostituisco la qualità
         Else
             ' -vn drops the video stream, and the audio is encoded with libmp3lame at 128 kbit/s.
@@ -440,7 +440,7 @@ Public Class Form2
 
     End Sub
 
-    Private Sub ComprimereVideoMPAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ComprimereVideoMPAToolStripMenuItem.Click
+    Private Sub ComprimereVideoMP4ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ComprimereVideoMP4ToolStripMenuItem.Click
         ela_compress()
     End Sub
 
@@ -456,7 +456,7 @@ Public Class Form2
         Me.Close()
     End Sub
 
-    Private Sub NumericUpDown1_Click(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
+    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         valore = NumericUpDown1.Value
     End Sub
 
@@ -478,7 +478,7 @@ Public Class Form2
         chiudo0 = False
         Me.Close()
     End Sub
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' chiudo0 is True from Load onward and blocks every close, including the title-bar button.
         ' Only the Esci menu item and Button1 clear it before calling Close.
         If chiudo0 = True Then
