@@ -70,12 +70,12 @@ Public Class Form1
 
             If File.Exists(percorsoFileCompleto) Then
                 Dim FFile As String = percorsoFileCompleto
-                Dim L As Single = New System.IO.FileInfo(FFile).Length
+                Dim dimensione As Single = New System.IO.FileInfo(FFile).Length
                 ' Bytes to MB, e.g. 52428800 / 1024 / 1024 = 50.00. Format uses the current
                 ' culture's decimal separator.
-                L = L / 1024 / 1024
-                Dim f As String = Format(L, "0.00") ' Utilizza la funzione Format per ottenere il risultato desiderato  
-                Label4.Text = "Dimensione Video: MB : " & f
+                dimensione = dimensione / 1024 / 1024
+                Dim dimensioneTesto As String = Format(dimensione, "0.00") ' Utilizza la funzione Format per ottenere il risultato desiderato  
+                Label4.Text = "Dimensione Video: MB : " & dimensioneTesto
 
             Else
                 Label4.Text = "File non trovato per il calcolo delle dimensioni."

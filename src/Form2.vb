@@ -11,8 +11,8 @@ Public Class Form2
     Dim filei As String
     Dim fileo As String
     Dim fmp As String
-    Dim ppty As String
-    Dim PIPO As Integer
+    Dim cartellaApp As String
+    Dim tipoUscita As Integer
     Dim valore As String
     Dim tempi As String
     Dim chiudo0 As Boolean
@@ -31,7 +31,7 @@ Public Class Form2
         rese()
         INFOToolStripMenuItem.Enabled = False
         Label10.Text = "Video MP4 - Compresso"
-        PIPO = 0
+        tipoUscita = 0
         MessageBox.Show("Scegliere Video originale MP4 da comprimere...")
         'apro
         APRI()
@@ -103,7 +103,7 @@ Public Class Form2
 
             ' The dialog title is the same in both modes; only the filter differs between MP4 and
             ' MP3.
-            If PIPO = 0 Then
+            If tipoUscita = 0 Then
                 'VIDEO salvo
 
                 ' Imposta le proprietà del dialogo di salvataggio del file
@@ -150,13 +150,13 @@ Public Class Form2
         ' Labels 4 and 5 hold sizes in MB rounded to two decimals. For example, 100 MB reduced to
         ' 35 MB gives (100 - 35) / 100 * 100 = 65.00%. A larger result gives a negative
         ' percentage.
-        Dim ee0 = CDbl(Label4.Text)
-        Dim ee1 = CDbl(Label5.Text)
-        Dim ele As Double = ee0 - ee1
-        ele = ele / CDbl(Label4.Text)
-        ele = ele * 100.0
-        Dim roundedDouble As String = ele.ToString("F2")
-        Label9.Text = roundedDouble + "%"
+        Dim dimensioneOriginale = CDbl(Label4.Text)
+        Dim dimensioneNuova = CDbl(Label5.Text)
+        Dim riduzione As Double = dimensioneOriginale - dimensioneNuova
+        riduzione = riduzione / dimensioneOriginale
+        riduzione = riduzione * 100.0
+        Dim percentuale As String = riduzione.ToString("F2")
+        Label9.Text = percentuale + "%"
         VisualizzaToolStripMenuItem.Enabled = True
         INFOToolStripMenuItem.Enabled = True
     End Sub
@@ -164,8 +164,8 @@ Public Class Form2
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
 
-        ' ppty ends with "\" (set in Load), so ffmpeg.exe is expected in the application folder.
-        Dim ffmpegPath As String = ppty & "ffmpeg.exe"
+        ' cartellaApp ends with "\" (set in Load), so ffmpeg.exe is expected in the application folder.
+        Dim ffmpegPath As String = cartellaApp & "ffmpeg.exe"
         Dim inputFile As String = filei
         Dim outputFile As String = fileo
 
@@ -176,9 +176,9 @@ Public Class Form2
         If duration.TotalSeconds = 0 Then duration = TimeSpan.FromSeconds(1)
 
         Dim arguments As String
-        ' PIPO 0 produces a compressed MP4 and PIPO 1 produces an MP3. Salva reads the same flag
-        ' to pick its file filter.
-        If PIPO = 0 Then
+        ' tipoUscita 0 produces a compressed MP4 and tipoUscita 1 produces an MP3. Salva reads the
+        ' same flag to pick its file filter.
+        If tipoUscita = 0 Then
             arguments = String.Format("-i ""{0}"" -vcodec libx264 -crf 30 -acodec aac -y ""{1}""", inputFile, outputFile)
             ' The quality is injected by replacing the "-crf 30" placeholder with valore, so a "30"
             ' in a file path stays as it is. valore is set to "30" in Load and changed in
@@ -357,7 +357,7 @@ Public Class Form2
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         chiudo0 = True
         Dim CartellaPPY As String = Application.StartupPath
-        ppty = CartellaPPY & "\"
+        cartellaApp = CartellaPPY & "\"
         valore = "30"
         Me.Text = My.Application.Info.Title & " - " & String.Format("Versione {0}", My.Application.Info.Version.ToString)
     End Sub
@@ -369,8 +369,8 @@ Public Class Form2
         fileo = ""
         rese()
         INFOToolStripMenuItem.Enabled = False
-        ' PIPO must be set after rese(), because rese() puts it back to 0.
-        PIPO = 1
+        ' tipoUscita must be set after rese(), because rese() puts it back to 0.
+        tipoUscita = 1
         Label10.Text = "Video MP4 - Audio MP3"
         MessageBox.Show("Scegliere Video originale MP4 da comprimere in formato AUDIO MP3...")
         'apro
@@ -411,8 +411,8 @@ Public Class Form2
         rese()
     End Sub
     ''' <summary>
-    ''' This resets paths, mode and UI to the idle state. Callers that need PIPO other than 0 must
-    ''' set it after this call.
+    ''' This resets paths, mode and UI to the idle state. Callers that need tipoUscita other than 0
+    ''' must set it after this call.
     ''' </summary>
     Private Sub rese()
         ' Stopping playback here releases the player's hold on whatever file it was showing.
@@ -420,7 +420,7 @@ Public Class Form2
         fileo = ""
         filei = ""
         fmp = ""
-        PIPO = 0
+        tipoUscita = 0
 
         OperazioneToolStripMenuItem.Enabled = True
         NumericUpDown1.Enabled = True
@@ -498,7 +498,7 @@ Public Class Form2
         rese()
         INFOToolStripMenuItem.Enabled = False
         Label10.Text = "Video MP4"
-        PIPO = 0
+        tipoUscita = 0
         MessageBox.Show("Scegliere Video originale MP4 ..")
         'apro
         APRI()
@@ -571,7 +571,7 @@ Public Class Form2
         rese()
         INFOToolStripMenuItem.Enabled = False
         Label10.Text = "Video MP4"
-        PIPO = 0
+        tipoUscita = 0
         MessageBox.Show("Scegliere Video originale MP4 ..")
         'apro
         APRI()

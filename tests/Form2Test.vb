@@ -7,13 +7,13 @@ Imports Download_URL
 Public Class Form2Test
 
     ''' <summary>Form2 after Load, with the files that its dialogs would have chosen.</summary>
-    Private Shared Function Preparato(ingresso As String, uscita As String, pipo As Integer) As Form2
+    Private Shared Function Preparato(ingresso As String, uscita As String, tipoUscita As Integer) As Form2
         ComeIlProgramma()
         Dim gestione As New Form2()
         Chiama(gestione, "Form2_Load", Nothing, EventArgs.Empty)
         Imposta(gestione, "filei", ingresso)
         Imposta(gestione, "fileo", uscita)
-        Imposta(gestione, "PIPO", pipo)
+        Imposta(gestione, "tipoUscita", tipoUscita)
         gestione.BackgroundWorker1.WorkerReportsProgress = True
         gestione.BackgroundWorker1.WorkerSupportsCancellation = True
         Return gestione
