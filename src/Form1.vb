@@ -33,15 +33,13 @@ Public Class Form1
     ''' "clip.mp4". Only a trailing ".f" followed by digits, as yt-dlp names a format, is removed.
     ''' </summary>
     Private Sub puli()
-        ' Ottieni il percorso completo del file
-        Dim percorsoUtente As String = percorsoFileCompleto
-        If String.IsNullOrEmpty(percorsoUtente) Then Exit Sub
+        If String.IsNullOrEmpty(percorsoFileCompleto) Then Exit Sub
 
         ' Estrai la directory e il nome del file dal percorso completo
-        Dim cartella As String = System.IO.Path.GetDirectoryName(percorsoUtente)
+        Dim cartella As String = System.IO.Path.GetDirectoryName(percorsoFileCompleto)
 
-        Dim nomeFile As String = System.IO.Path.GetFileNameWithoutExtension(percorsoUtente)
-        Dim extensione As String = System.IO.Path.GetExtension(percorsoUtente)
+        Dim nomeFile As String = System.IO.Path.GetFileNameWithoutExtension(percorsoFileCompleto)
+        Dim extensione As String = System.IO.Path.GetExtension(percorsoFileCompleto)
 
         ' Rimuovi l'estensione originale dal nome del file (se presente)
         Dim nomeFilePuliti As String = System.Text.RegularExpressions.Regex.Replace(nomeFile, "\.f[0-9]+$", "")
@@ -69,8 +67,7 @@ Public Class Form1
             Label3.Text = percorsoFileCompleto
 
             If File.Exists(percorsoFileCompleto) Then
-                Dim FFile As String = percorsoFileCompleto
-                Dim dimensione As Single = New System.IO.FileInfo(FFile).Length
+                Dim dimensione As Single = New System.IO.FileInfo(percorsoFileCompleto).Length
                 ' Bytes to MB, e.g. 52428800 / 1024 / 1024 = 50.00. Format uses the current
                 ' culture's decimal separator.
                 dimensione = dimensione / 1024 / 1024
@@ -104,8 +101,7 @@ Public Class Form1
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Built from the profile folder, so this path may not exist. The newest-mp4 lookup in
         ' ScaricaVideoAsync checks Directory.Exists first.
-        Dim downloadPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Downloads")
-        dirdown = downloadPath
+        dirdown = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Downloads")
         Label1.Text = dirdown
         chiudo = True
 
@@ -190,8 +186,7 @@ Public Class Form1
 
             ' On cancel, dirdown stays unchanged.
             If fbd.ShowDialog() = DialogResult.OK Then
-                Dim selectedPath As String = fbd.SelectedPath
-                dirdown = selectedPath
+                dirdown = fbd.SelectedPath
                 Label1.Text = dirdown
             End If
         End Using
@@ -238,8 +233,7 @@ Public Class Form1
 
     End Sub
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim chis As Boolean = chiudo
-        If chis = True Then
+        If chiudo = True Then
             MessageBox.Show("Usare l'apposito tasto!")
             e.Cancel = True
 

@@ -82,13 +82,10 @@ Public Class Form2
             dlgApri.RestoreDirectory = True
 
             If dlgApri.ShowDialog() = DialogResult.OK Then
-                Dim selectedFile As String = dlgApri.FileName
-                filei = selectedFile
-                ' Recupera il percorso del file
-                Dim percorsoMp4 As String = filei
+                filei = dlgApri.FileName
 
                 ' Recupera le dimensioni del file
-                Dim infoFile As New FileInfo(percorsoMp4)
+                Dim infoFile As New FileInfo(filei)
                 ' Bytes are divided by 1024 * 1024, so 52,428,800 bytes shows as 50.
                 Dim dimensioneFile As Double = infoFile.Length / (1024 * 1024)
 
@@ -135,8 +132,7 @@ Public Class Form2
 
     Private Sub finale()
         'dimensione file audio/video
-        Dim percorsoMp4 As String = fileo
-        Dim infoFile As New FileInfo(percorsoMp4)
+        Dim infoFile As New FileInfo(fileo)
         Dim dimensioneFile As Double = infoFile.Length / (1024 * 1024)
         Label5.Text = Math.Round(dimensioneFile, 2)
 
@@ -356,8 +352,7 @@ Public Class Form2
 
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         chiudo0 = True
-        Dim CartellaPPY As String = Application.StartupPath
-        cartellaApp = CartellaPPY & "\"
+        cartellaApp = Application.StartupPath & "\"
         valore = "30"
         Me.Text = My.Application.Info.Title & " - " & String.Format("Versione {0}", My.Application.Info.Version.ToString)
     End Sub
@@ -528,14 +523,11 @@ Public Class Form2
         ProgressBar1.Value = 0
         NumericUpDown1.Enabled = False
         Try
-            Dim inputFile As String = filei
-            Dim outputFile As String = fileo
-
             ' Modifica il cursore del mouse o mostra un'indicazione di caricamento
             Me.Cursor = Cursors.WaitCursor
 
             ' Chiama la funzione di rimozione audio
-            VideoTools.RimuoviAudioMp4(inputFile, outputFile)
+            VideoTools.RimuoviAudioMp4(filei, fileo)
 
             ' Ripristina il cursore del mouse
             Me.Cursor = Cursors.Default
@@ -655,8 +647,7 @@ Public Class Form2
             dlgApri.RestoreDirectory = True
 
             If dlgApri.ShowDialog() = DialogResult.OK Then
-                Dim selectedFile As String = dlgApri.FileName
-                fmp = selectedFile
+                fmp = dlgApri.FileName
             End If
         End Using
     End Sub
@@ -754,8 +745,7 @@ Public Class Form2
             MsgBox("File unito con successo!", vbInformation, "Completato")
 
             ' Calcolo e aggiornamento dell'interfaccia utente
-            Dim percorsoMp4 As String = outputPathGlobal
-            Dim infoFile As New FileInfo(percorsoMp4)
+            Dim infoFile As New FileInfo(outputPathGlobal)
             Dim dimensioneFile As Double = infoFile.Length / (1024 * 1024)
             Label5.Text = Math.Round(dimensioneFile, 2)
         Else

@@ -34,9 +34,8 @@ Public Class unione
 
             ' Se l'utente sceglie un file e clicca OK
             If ofd.ShowDialog() = DialogResult.OK Then
-                Dim filePath As String = ofd.FileName
                 Try
-                    file10 = filePath
+                    file10 = ofd.FileName
                     TextBox1.Text = file10
                 Catch ex As Exception
                     MessageBox.Show("Errore nell'apertura del file: " & ex.Message)
@@ -58,9 +57,8 @@ Public Class unione
 
             ' Se l'utente sceglie un file e clicca OK
             If ofd.ShowDialog() = DialogResult.OK Then
-                Dim filePath As String = ofd.FileName
                 Try
-                    file20 = filePath
+                    file20 = ofd.FileName
                     TextBox2.Text = file20
                 Catch ex As Exception
                     MessageBox.Show("Errore nell'apertura del file: " & ex.Message)
@@ -83,9 +81,8 @@ Public Class unione
 
             ' Se l'utente sceglie una posizione e clicca OK
             If sfd.ShowDialog() = DialogResult.OK Then
-                Dim filePath As String = sfd.FileName
                 Try
-                    file30 = filePath
+                    file30 = sfd.FileName
                     TextBox3.Text = file30
 
                 Catch ex As Exception
@@ -113,18 +110,8 @@ Public Class unione
     ''' Async Sub lets the form stay responsive while the merge is awaited.
     ''' </summary>
     Private Async Sub btnUnisci_Click(sender As Object, e As EventArgs) Handles btnUnisci.Click
-        Dim ok As Boolean = controllo()
-        If ok Then
+        If controllo() Then
             Dim joiner As New VideoJoiner()
-
-            ' Percorsi dei file MP4 da unire
-            Dim videoPath1 As String = file10
-            Dim videoPath2 As String = file20
-
-
-            ' Percorso di output
-            Dim outputPath As String = file30
-
 
             ' Mostra un indicatore di elaborazione
             lblStato.Text = "Elaborazione in corso..."
@@ -137,13 +124,11 @@ Public Class unione
 
             Try
                 ' Esegui l'unione in background
-                Dim retorno As Boolean
-
                 ' After the Await the code continues on the UI thread, so the controls below can
                 ' be updated directly. False reports a failed merge; exceptions go to the Catch.
-                retorno = Await joiner.MergeMismatchedVideosAsync(videoPath1, videoPath2, outputPath)
+                Dim riuscito As Boolean = Await joiner.MergeMismatchedVideosAsync(file10, file20, file30)
 
-                If retorno Then
+                If riuscito Then
                     MessageBox.Show("Video uniti con successo!", "Completato",
                                MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
