@@ -1,12 +1,5 @@
 Imports System.IO
-Imports System.Runtime.InteropServices
-Imports AxWMPLib
-Imports WMPLib
-Imports System.Security.Cryptography
-Imports System.IO.Compression
-Imports System.Text
 Imports System.Text.RegularExpressions
-Imports System.Drawing.Imaging
 
 
 ''' <summary>
@@ -120,7 +113,7 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' 2. RIMUOVI PARAMETRI PLAYLIST (Leggerezza e Ripulitura) 
+        ' Rimuovi parametri playlist
         Try
             ' Se il link contiene la playlist, lo taglio alla radice del singolo video
             If videoUrl.Contains("?list=") Then
