@@ -160,7 +160,8 @@ Public Class Form2
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
 
-        ' cartellaApp ends with "\" (set in Load), so ffmpeg.exe is expected in the application folder.
+        ' cartellaApp ends with "\" (set in Load), so ffmpeg.exe is expected in the application
+        ' folder.
         Dim ffmpegPath As String = cartellaApp & "ffmpeg.exe"
         Dim inputFile As String = filei
         Dim outputFile As String = fileo
